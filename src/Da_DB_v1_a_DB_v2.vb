@@ -126,7 +126,7 @@ Public Class Da_DB_v1_a_DB_v2
         If CheckBox2.Checked = True Then
             ntext = "\msx2\D2msx2.txt"
             nomedir = "\msx2"
-            nometext = "\MSX2\dMSX2.txt"
+            nometext = "\msx2\dmsx2.txt"
             CheckBox1.Checked = False
             CheckBox3.Checked = False
             CheckBox4.Checked = False
