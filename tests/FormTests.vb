@@ -10,10 +10,14 @@ Public Class FormTests
     ' A v1 line whose fields fill their columns, so that a shifted column shows.
     Const FullLine As String = "Metal Gear 2 Solid Snake MSX Konami Co Ltd 1990 mgear2_a1.rom ROM512 Action stealth games1"
 
-    Private Function Open(catalogue As String, ParamArray lines() As String) As Da_DB_v1_a_DB_v2
+    Private Sub Write(catalogue As String, ParamArray lines() As String)
         Dim file As String = Path.Combine(folder, catalogue)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         If lines.Length > 0 Then System.IO.File.WriteAllLines(file, lines)
+    End Sub
+
+    Private Function Open(catalogue As String, ParamArray lines() As String) As Da_DB_v1_a_DB_v2
+        Write(catalogue, lines)
         Directory.SetCurrentDirectory(folder)
         form = New Da_DB_v1_a_DB_v2()
         form.Show()
@@ -32,7 +36,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub ProgramStartsAndKeepsRunning()
-        Open("msx1/dmsx1.txt", FullLine)
+        Write("msx1/dmsx1.txt", FullLine)
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AddiMsx.exe") & """")
         start.WorkingDirectory = folder
         start.UseShellExecute = False
@@ -61,8 +65,7 @@ Public Class FormTests
             New With {.Box = f.CheckBox3, .Read = "msx2+/dmsx2+.txt", .Saved = "msx2+/D2msx2+.txt"},
             New With {.Box = f.CheckBox4, .Read = "turbo/dTurbo.txt", .Saved = "turbo/D2turbo.txt"}}
         For Each family In families
-            Directory.CreateDirectory(Path.Combine(folder, Path.GetDirectoryName(family.Read)))
-            System.IO.File.WriteAllLines(Path.Combine(folder, family.Read), {family.Read})
+            Write(family.Read, family.Read)
             family.Box.Checked = True
             Assert.Equal({family.Read}, Items(f.ListBox1))
             f.Button4.PerformClick()
