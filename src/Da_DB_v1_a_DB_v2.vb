@@ -7,6 +7,8 @@ Public Class Da_DB_v1_a_DB_v2
        Dim felice, titolo, casa, anno, filename, [type], genere, salvato, comm As String
        Dim gradi As Integer
        On Error Resume Next
+       If ntext = Nothing Then Exit Sub
+       ListBox2.Items.Clear()
        For i As Integer = 0 To ListBox1.Items.Count - 1
            ListBox1.SelectedIndex() = i
            felice = ListBox1.SelectedItem
@@ -63,6 +65,7 @@ Public Class Da_DB_v1_a_DB_v2
     End Sub
    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
        Dim riga As Integer
+       If ListBox2.Items.Count = 0 Then Exit Sub
        Dim parziale As String = ntext.Substring(0, 7)
        ' This overwrites any existing new catalogue. All paths are relative to the folder captured
        ' at load.
@@ -90,6 +93,7 @@ Public Class Da_DB_v1_a_DB_v2
         Dim fileesiste As Boolean = My.Computer.FileSystem.FileExists(patho)
         If fileesiste = False Then
             ListBox1.Items.Add("Nonexistent file in :   " + patho)
+            ntext = Nothing
             Exit Sub
         End If
 
@@ -97,6 +101,7 @@ Public Class Da_DB_v1_a_DB_v2
         For Each line As String In lines
             ListBox1.Items.Add(line.Trim)
         Next
+        If lines.Length = 0 Then Exit Sub
 
         ListBox1.SelectedIndex() = 0
         titolo = ListBox1.SelectedItem
@@ -106,8 +111,10 @@ Public Class Da_DB_v1_a_DB_v2
         If titolo.Length = 113 Then
             ListBox1.Items.Clear()
             ListBox1.Items.Add(" Db already formatted ")
+            ntext = Nothing
             Exit Sub
         End If
+        salvato = "ko"
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
         ' Unchecking the other boxes raises their handlers too, but those only act when checked,

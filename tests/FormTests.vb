@@ -13,7 +13,7 @@ Public Class FormTests
     Private Sub Write(catalogue As String, ParamArray lines() As String)
         Dim file As String = Path.Combine(folder, catalogue)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
-        If lines.Length > 0 Then System.IO.File.WriteAllLines(file, lines)
+        System.IO.File.WriteAllLines(file, lines)
     End Sub
 
     Private Function Open(catalogue As String, ParamArray lines() As String) As Da_DB_v1_a_DB_v2
@@ -79,6 +79,7 @@ Public Class FormTests
         Dim f = Open("msx1/dmsx1.txt", FullLine, "Nemesis")
         f.CheckBox1.Checked = True
         f.Button4.PerformClick()
+        f.Button4.PerformClick()
         Assert.Equal({
             "\Metal Gear 2 Solid Snake MSX\Konami Co Ltd\1990\mgear2_a1.rom\ROM512\Action stealth games\1\" & Space(19) & "\",
             "\Nemesis" & Space(21) & "\" & Space(13) & "\" & Space(4) & "\" & Space(13) & "\" & Space(6) & "\" & Space(20) & "\ \" & Space(19) & "\"},
@@ -88,8 +89,11 @@ Public Class FormTests
     <Fact>
     Public Sub SaveOverwritesAndEscThenClosesAtOnce()
         Dim f = Open("msx1/dmsx1.txt", "Nemesis")
-        System.IO.File.WriteAllText(Path.Combine(folder, "msx1/D2msx1.txt"), "old 1" & vbLf & "old 2" & vbLf & "old 3" & vbLf)
+        Write("msx1/D2msx1.txt", "old 1", "old 2", "old 3")
+        f.Button2.PerformClick()
         f.CheckBox1.Checked = True
+        f.Button2.PerformClick()
+        Assert.Equal({"old 1", "old 2", "old 3"}, System.IO.File.ReadAllLines(Path.Combine(folder, "msx1/D2msx1.txt")))
         f.Button4.PerformClick()
         f.Button2.PerformClick()
         Assert.Equal(Items(f.ListBox2), System.IO.File.ReadAllLines(Path.Combine(folder, "msx1/D2msx1.txt")))
@@ -98,12 +102,17 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub MissingOrAlreadyFormattedCatalogueShowsAMessage()
-        Dim f = Open("msx2/dmsx2.txt")
+    Public Sub EmptyMissingOrAlreadyFormattedCatalogueSavesNothing()
+        Dim f = Open("msx2+/dmsx2+.txt")
+        f.CheckBox3.Checked = True
+        Assert.Empty(Items(f.ListBox1))
         f.CheckBox1.Checked = True
         Assert.Equal({"Nonexistent file in :   " & folder & "\msx1\dmsx1.txt"}, Items(f.ListBox1))
-        System.IO.File.WriteAllLines(Path.Combine(folder, "msx2/dmsx2.txt"), {New String("x"c, 113), FullLine})
+        Write("msx2/dmsx2.txt", New String("x"c, 113), FullLine)
+        Write("msx2/D2msx2.txt", "old")
         f.CheckBox2.Checked = True
         Assert.Equal({" Db already formatted "}, Items(f.ListBox1))
+        f.Button2.PerformClick()
+        Assert.Equal({"old"}, System.IO.File.ReadAllLines(Path.Combine(folder, "msx2/D2msx2.txt")))
     End Sub
 End Class
