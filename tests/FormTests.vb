@@ -89,14 +89,15 @@ Public Class FormTests
     <Fact>
     Public Sub SaveOverwritesAndEscThenClosesAtOnce()
         Dim f = Open("msx1/dmsx1.txt", "Nemesis")
+        Dim saved As String = Path.Combine(folder, "msx1/D2msx1.txt")
         Write("msx1/D2msx1.txt", "old 1", "old 2", "old 3")
         f.Button2.PerformClick()
         f.CheckBox1.Checked = True
         f.Button2.PerformClick()
-        Assert.Equal({"old 1", "old 2", "old 3"}, System.IO.File.ReadAllLines(Path.Combine(folder, "msx1/D2msx1.txt")))
+        Assert.Equal({"old 1", "old 2", "old 3"}, System.IO.File.ReadAllLines(saved))
         f.Button4.PerformClick()
         f.Button2.PerformClick()
-        Assert.Equal(Items(f.ListBox2), System.IO.File.ReadAllLines(Path.Combine(folder, "msx1/D2msx1.txt")))
+        Assert.Equal(Items(f.ListBox2), System.IO.File.ReadAllLines(saved))
         f.Button3.PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
