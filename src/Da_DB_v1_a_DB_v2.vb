@@ -1,6 +1,5 @@
 Public Class Da_DB_v1_a_DB_v2
-   Dim ac, bc, cc, dc, ec, titolo, casa, anno, genere, [type], filename As String
-   Dim felice, nometext, primadir, nomedir, ntext, salvato, comm, gradi As String
+   Dim nometext, primadir, nomedir, ntext, salvato As String
    Private Sub button4_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
        ' These locals shadow the form fields, so this salvato never changes the save state that is
        ' checked on exit.
