@@ -1,50 +1,48 @@
 Public Class Da_DB_v1_a_DB_v2
    Dim nometext, primadir, nomedir, ntext, salvato As String
    Private Sub button4_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-       ' These locals shadow the form fields, so this salvato never changes the save state that is
-       ' checked on exit.
-       Dim felice, titolo, casa, anno, filename, [type], genere, salvato, comm As String
+       Dim line, titolo, casa, anno, filename, [type], genere, flag, comm As String
        Dim gradi As Integer
        On Error Resume Next
        If ntext = Nothing Then Exit Sub
        ListBox2.Items.Clear()
        For i As Integer = 0 To ListBox1.Items.Count - 1
            ListBox1.SelectedIndex() = i
-           felice = ListBox1.SelectedItem
+           line = ListBox1.SelectedItem
            ' Padding to 112 lets every Substring below succeed on short lines, and any missing
            ' fields come out as spaces.
-           felice = felice.PadRight(112, Chr(32))
+           line = line.PadRight(112, Chr(32))
 
            ' Columns are fixed. The title takes 0-27, then one separator column is skipped before
            ' each field (29, 43, 48, 62, 69). The flag at 89 follows the genre directly.
-           titolo = felice.Substring(0, 28)
+           titolo = line.Substring(0, 28)
            titolo = titolo.PadRight(28, Chr(32))
 
-           casa = felice.Substring(29, 13)
+           casa = line.Substring(29, 13)
            casa = casa.PadRight(13, Chr(32))
 
-           anno = felice.Substring(43, 4)
+           anno = line.Substring(43, 4)
            anno = anno.PadRight(4, Chr(32))
 
-           filename = felice.Substring(48, 13)
+           filename = line.Substring(48, 13)
            filename = filename.PadRight(13, Chr(32))
 
-           [type] = felice.Substring(62, 6)
+           [type] = line.Substring(62, 6)
            [type] = [type].PadRight(6, Chr(32))
 
-           genere = felice.Substring(69, 20)
+           genere = line.Substring(69, 20)
            genere = genere.PadRight(20, Chr(32))
 
            gradi = Len(genere)
 
-           salvato = felice.Substring(89, 1)
-           salvato = salvato.PadRight(1, Chr(32))
+           flag = line.Substring(89, 1)
+           flag = flag.PadRight(1, Chr(32))
 
            ' The comment field is always written blank, 19 spaces wide.
            comm = " "
            comm = comm.PadRight(19, Chr(32))
 
-           ListBox2.Items.Add("\" + titolo + "\" + casa + "\" + anno + "\" + filename + "\" + [type] + "\" + genere + "\" + salvato + "\" + comm + "\")
+           ListBox2.Items.Add("\" + titolo + "\" + casa + "\" + anno + "\" + filename + "\" + [type] + "\" + genere + "\" + flag + "\" + comm + "\")
 
        Next
    End Sub
