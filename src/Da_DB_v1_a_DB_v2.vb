@@ -1,8 +1,7 @@
 Public Class Da_DB_v1_a_DB_v2
-   Dim nometext, primadir, nomedir, ntext, salvato As String
+   Dim nometext, primadir, ntext, salvato As String
    Private Sub button4_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
        Dim line, titolo, casa, anno, filename, [type], genere, flag, comm As String
-       Dim gradi As Integer
        On Error Resume Next
        If ntext = Nothing Then Exit Sub
        ListBox2.Items.Clear()
@@ -33,8 +32,6 @@ Public Class Da_DB_v1_a_DB_v2
            genere = line.Substring(69, 20)
            genere = genere.PadRight(20, Chr(32))
 
-           gradi = Len(genere)
-
            flag = line.Substring(89, 1)
            flag = flag.PadRight(1, Chr(32))
 
@@ -63,7 +60,6 @@ Public Class Da_DB_v1_a_DB_v2
    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
        Dim riga As Integer
        If ListBox2.Items.Count = 0 Then Exit Sub
-       Dim parziale As String = ntext.Substring(0, 7)
        ' This overwrites any existing new catalogue. All paths are relative to the folder captured
        ' at load.
        Dim scrivi As New System.IO.StreamWriter(primadir + ntext)
@@ -77,9 +73,7 @@ Public Class Da_DB_v1_a_DB_v2
    End Sub
     Sub carica(ByVal nometext As String)
 
-        Dim pathdir As String = primadir + nomedir
         Dim patho As String = primadir + nometext
-        Dim pathd As String = primadir + ntext
 
         Dim titolo As String
         Dim lines() As String
@@ -118,7 +112,6 @@ Public Class Da_DB_v1_a_DB_v2
         ' so exactly one family loads.
         If CheckBox1.Checked = True Then
             ntext = "\msx1\D2msx1.txt"
-            nomedir = "\msx1"
             nometext = "\msx1\dmsx1.txt"
             CheckBox2.Checked = False
             CheckBox3.Checked = False
@@ -129,7 +122,6 @@ Public Class Da_DB_v1_a_DB_v2
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             ntext = "\msx2\D2msx2.txt"
-            nomedir = "\msx2"
             nometext = "\msx2\dmsx2.txt"
             CheckBox1.Checked = False
             CheckBox3.Checked = False
@@ -140,7 +132,6 @@ Public Class Da_DB_v1_a_DB_v2
     Private Sub CheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             ntext = "\msx2+\D2msx2+.txt"
-            nomedir = "\msx2+"
             nometext = "\msx2+\dmsx2+.txt"
             CheckBox2.Checked = False
             CheckBox1.Checked = False
@@ -151,7 +142,6 @@ Public Class Da_DB_v1_a_DB_v2
     Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked = True Then
             ntext = "\turbo\D2turbo.txt"
-            nomedir = "\Turbo"
             nometext = "\turbo\dTurbo.txt"
             CheckBox1.Checked = False
             CheckBox3.Checked = False
