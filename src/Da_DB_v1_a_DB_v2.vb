@@ -75,7 +75,7 @@ Public Class Da_DB_v1_a_DB_v2
 
         Dim patho As String = primadir + nometext
 
-        Dim titolo As String
+        Dim primariga As String
         Dim lines() As String
 
         ListBox2.Items.Clear()
@@ -95,11 +95,11 @@ Public Class Da_DB_v1_a_DB_v2
         If lines.Length = 0 Then Exit Sub
 
         ListBox1.SelectedIndex() = 0
-        titolo = ListBox1.SelectedItem
+        primariga = ListBox1.SelectedItem
         ' A converted record is 113 characters long: 104 field characters plus 9 backslashes. So
         ' if the first line has that length, the file counts as already converted. Only the first
         ' line is checked.
-        If titolo.Length = 113 Then
+        If primariga.Length = 113 Then
             ListBox1.Items.Clear()
             ListBox1.Items.Add(" Db already formatted ")
             ntext = Nothing
